@@ -1,0 +1,166 @@
+Namespace DrareRen.DataGridColumns
+''' <summary>
+''' Editor control with a date/time text box and an AM/PM label; it records which way the grid
+''' should move when editing ends.
+''' </summary>
+Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
+
+    ''' <summary>
+    ''' Pending move set by the key preview and read by MyBase_LostFocus; an empty string means stay
+    ''' put.
+    ''' </summary>
+    Private _dir As String
+    ''' <summary>
+    ''' Set when Home, End or Left is pressed with the caret at the start, or Right with the caret
+    ''' at the end; the next such key then moves the cell.
+    ''' </summary>
+    Private _dir2 As Boolean
+
+    Private Sub AMPM_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AMPM.Click
+        ' Any text other than "AM" becomes "AM".
+        AMPM.Text = IIf(AMPM.Text = "AM", "PM", "AM")
+    End Sub
+
+    Protected Overrides Function ProcessKeyPreview(ByRef m As System.Windows.Forms.Message) As Boolean
+        Try
+            If (box.forNavigation) Then
+                Select Case m.WParam.ToInt32
+                    Case 13 'enter
+                        MyBase.Finalize()
+                        Dim dg As DataGrid = Parent
+                        Dim i As DataGridCell
+                        i = dg.CurrentCell
+                        ' Enter moves right, or down from the last visible column.
+                        If i.ColumnNumber + 1 <> dg.VisibleColumnCount Then
+                            _dir = "RIGHT"
+                        Else
+                            _dir = "DOWN"
+                        End If
+                    Case 27 'esc
+                        MyBase.Finalize()
+                        _dir = ""
+                    Case 33 'page up
+                        Dim dg As DataGrid = Parent
+                        ' Page Up and Up only move when a row above exists.
+                        If dg.CurrentRowIndex > 0 Then
+                            MyBase.Finalize()
+                            _dir = "PGUP"
+                        End If
+                    Case 34 'page down
+                        MyBase.Finalize()
+                        _dir = "PGDN"
+                    Case 35 'end
+                        If _dir2 Then
+                            Dim dg As DataGrid = Parent
+                            Dim i As DataGridCell
+                            i = dg.CurrentCell
+                            If Not (i.ColumnNumber + 1 = dg.VisibleColumnCount) And box.SelectionStart >= box.TextLength Then
+                                MyBase.Finalize()
+                                _dir = "END"
+                            End If
+                        Else
+                            If box.SelectionStart = 0 Then
+                                _dir2 = True
+                            End If
+                        End If
+                    Case 36 'home
+                        If _dir2 Then
+                            Dim dg As DataGrid = Parent
+                            Dim i As DataGridCell : i = dg.CurrentCell
+                            If i.ColumnNumber > 0 And box.SelectionStart = 0 Then
+                                MyBase.Finalize()
+                                _dir = "HOME"
+                            End If
+                        Else
+                            If box.SelectionStart = 0 Then
+                                _dir2 = True
+                            End If
+                        End If
+                    Case 37 'left
+                        If _dir2 Then
+                            Dim dg As DataGrid = Parent
+                            Dim i As DataGridCell : i = dg.CurrentCell
+                            If i.ColumnNumber > 0 And box.SelectionStart = 0 Then
+                                MyBase.Finalize()
+                                _dir = "LEFT"
+                            End If
+                            ' Left and Right clear the flag after the second press; Home and End
+                            ' keep it.
+                            _dir2 = False
+                        Else
+                            If box.SelectionStart = 0 Then
+                                _dir2 = True
+                            End If
+                        End If
+                    Case 38 'up
+                        Dim dg As DataGrid = Parent
+                        If dg.CurrentRowIndex > 0 Then
+                            MyBase.Finalize()
+                            _dir = "UP"
+                        End If
+                    Case 39 'right
+                        If _dir2 Then
+                            If box.SelectionStart >= box.TextLength Then
+                                MyBase.Finalize()
+                                _dir = "RIGHT"
+                            End If
+                            _dir2 = False
+                        Else
+                            If box.SelectionStart >= box.TextLength Then
+                                _dir2 = True
+                            End If
+                        End If
+                    Case 40 'down
+                        MyBase.Finalize()
+                        _dir = "DOWN"
+                End Select
+            End If
+            ' Every previewed key sets this, so the keys that follow are checked for moving.
+            box.forNavigation = True
+        Catch ex As System.Exception
+        End Try
+        ' Never consumes the key, so the text box still receives it.
+        Return False
+    End Function
+
+    Private Sub MyBase_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            If _dir <> "" Then
+                Dim dg As DataGrid = Parent
+                Dim i As Integer = dg.CurrentRowIndex
+                Dim j As DataGridCell = dg.CurrentCell
+                Dim c As Integer = j.ColumnNumber
+                Select Case _dir
+                    Case "PGUP"
+                        ' With row 25 current and 10 visible rows, the target is row 15.
+                        i = dg.CurrentRowIndex - dg.VisibleRowCount
+                    Case "PGDN"
+                        i = dg.CurrentRowIndex + dg.VisibleRowCount
+                    Case "END"
+                        c = dg.VisibleColumnCount - 1
+                    Case "HOME"
+                        c = 0
+                    Case "LEFT"
+                        ' Left and Right use Tab keystrokes and skip the CurrentCell assignment
+                        ' below.
+                        SendKeys.Send("+{TAB}")
+                        _dir = ""
+                        Exit Sub
+                    Case "UP"
+                        i = dg.CurrentRowIndex - 1
+                    Case "RIGHT"
+                        SendKeys.Send("{TAB}")
+                        _dir = ""
+                        Exit Sub
+                    Case "DOWN"
+                        i = dg.CurrentRowIndex + 1
+                End Select
+                dg.CurrentCell = New DataGridCell(i, c)
+                dg.Refresh()
+                _dir = ""
+            End If
+        Catch ex As System.Exception
+        End Try
+    End Sub
+End Class
+End Namespace

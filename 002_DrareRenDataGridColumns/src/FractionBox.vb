@@ -1,0 +1,68 @@
+Imports DrareRen.DataGridColumns
+
+Namespace DrareRen.DataGridColumns
+Partial Public Class FractionBox
+
+    Private m_runOnceCellControl As String
+
+    Private m_runOnceCellControlTab As Boolean
+
+	Public Sub New()
+		MyBase.New()
+
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+
+		'Add any initialization after the InitializeComponent() call
+
+	End Sub
+
+    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Try
+            'physically move the cell. 
+            If m_runOnceCellControl <> "" Then
+                Dim dataGrid As DataGrid = CType(Me.Parent, DataGrid)
+                Dim rowCount As Integer = dataGrid.CurrentRowIndex
+                Dim columnCount As Integer = dataGrid.CurrentCell.ColumnNumber
+                Dim KeyReleased As String = m_runOnceCellControl
+                Select Case (KeyReleased)
+                    Case "PAGE UP"
+                        ' The new row is not range-checked before it is assigned to CurrentCell.
+                        rowCount = rowCount - dataGrid.VisibleRowCount
+                    Case "PAGE DOWN"
+                        rowCount = rowCount + dataGrid.VisibleRowCount
+                    Case "END"
+                        ' Moves to the last visible column index, so five visible columns gives
+                        ' column 4.
+                        columnCount = dataGrid.VisibleColumnCount - 1
+                    Case "HOME"
+                        columnCount = 0
+                    Case "ENTER"
+                        ' Enter and Tab are passed back to the grid as keystrokes, and the cell
+                        ' move below is skipped.
+                        SendKeys.Send(Keys.Enter)
+                        m_runOnceCellControl = ""
+                        Exit Try
+                    Case "UP"
+                        rowCount = rowCount - 1
+                    Case "TAB"
+                        SendKeys.Send(Keys.Tab)
+                        m_runOnceCellControl = ""
+                        Exit Try
+                    Case "DOWN"
+                        rowCount = rowCount + 1
+                End Select
+                dataGrid.CurrentCell = New DataGridCell(rowCount, columnCount)
+                dataGrid.Refresh()
+                ' Clearing the key makes each move run only once. If an earlier line throws, the
+                ' key stays set and the empty catch hides the error.
+                m_runOnceCellControl = ""
+            End If
+        Catch ex As Exception
+            'do nothing
+        End Try
+
+    End Sub
+End Class
+End Namespace

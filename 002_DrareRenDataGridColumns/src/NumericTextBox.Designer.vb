@@ -1,0 +1,30 @@
+Namespace DrareRen.DataGridColumns
+Partial Class NumericTextBox
+    Inherits TextBox
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+
+        MyBase.Dispose(disposing)
+    End Sub
+#Region " Windows Form Designer generated code "
+
+    Private Sub InitializeComponent()
+        ToolTip1 = New System.Windows.Forms.ToolTip()
+        '
+        'NumericTextBox
+        '
+        Me.ResumeLayout()
+    End Sub
+
+#End Region
+    Dim ToolTip1 As ToolTip
+    Dim components As System.ComponentModel.Container
+
+End Class
+
+End Namespace
