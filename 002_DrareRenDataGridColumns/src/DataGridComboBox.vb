@@ -398,6 +398,7 @@ Public Class DataGridComboBox
                 Dim g As Graphics
                 Dim Bpen As Pen
                 g = Me.CreateGraphics()
+                brushDefaultBack = New SolidBrush(Me.BackColor)
                 Bpen = New Pen(Color.White, 2)
                 g.FillRectangle(brushDefaultBack, Me.ClientRectangle)
                 ' After any paint ButtonColor reads LightBlue, while the button keeps the brush

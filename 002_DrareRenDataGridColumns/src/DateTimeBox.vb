@@ -16,6 +16,11 @@ Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
     ''' </summary>
     Private _dir2 As Boolean
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
     Private Sub AMPM_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AMPM.Click
         ' Any text other than "AM" becomes "AM".
         AMPM.Text = IIf(AMPM.Text = "AM", "PM", "AM")
@@ -123,7 +128,7 @@ Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
         Return False
     End Function
 
-    Private Sub MyBase_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MyBase_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LostFocus
         Try
             If _dir <> "" Then
                 Dim dg As DataGrid = Parent

@@ -3,6 +3,11 @@ Namespace DrareRen.DataGridColumns
 
     Private components As System.ComponentModel.Container
 
+    Public Sub New()
+        MyBase.New()
+        SetupToolTip()
+    End Sub
+
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Clean up any resources being used.
         If disposing Then

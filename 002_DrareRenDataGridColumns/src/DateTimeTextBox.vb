@@ -118,7 +118,7 @@ Namespace DrareRen.DataGridColumns
     End Property
 
     'sets the expected text length for the current stencil
-    Private Sub DateTimeTextBox_Enter(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DateTimeTextBox_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Enter
         Try
 
             ' Dates with a four-digit year are 10 characters long, as in "31/12/2024"; all other
@@ -551,6 +551,45 @@ Namespace DrareRen.DataGridColumns
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Per-key check of the MM/DD and DD/MM stencils: delimiters after the day and the month.
+    ''' </summary>
+    Private Sub CheckEnteredValue(ByVal e As KeyPressEventArgs)
+        CheckDigitsAndDelimiters(e, 2, 5)
+    End Sub
+
+    ''' <summary>
+    ''' Per-key check of the YYYYMMDD stencil: delimiters after the year and the month.
+    ''' </summary>
+    Private Sub CheckForMonthsYears(ByVal e As KeyPressEventArgs)
+        CheckDigitsAndDelimiters(e, 4, 7)
+    End Sub
+
+    ''' <summary>
+    ''' Per-key check of the time stencils: delimiters after the hours and the minutes.
+    ''' </summary>
+    Private Sub CheckEnteredTimeValue(ByVal e As KeyPressEventArgs)
+        CheckDigitsAndDelimiters(e, 2, 5)
+    End Sub
+
+    ''' <summary>
+    ''' Backspace passes. A digit goes in while the text is shorter than maxLen; typed at the end
+    ''' on a delimiter position (pos1 or pos2), the delimiter is added before it. The delimiter
+    ''' itself is taken only on those positions. Every other key is refused with a warning.
+    ''' </summary>
+    Private Sub CheckDigitsAndDelimiters(ByVal e As KeyPressEventArgs, ByVal pos1 As Integer, ByVal pos2 As Integer)
+        If e.KeyChar = ChrW(Keys.Back) Then Exit Sub
+        Dim pos As Integer = Me.SelectionStart
+        If Me.TextLength - Me.SelectionLength >= maxLen Then
+            e.Handled = True
+        ElseIf Char.IsDigit(e.KeyChar) Then
+            If (pos = pos1 OrElse pos = pos2) AndAlso pos = Me.TextLength Then Me.AppendText(DelimiterChar)
+        ElseIf Not (e.KeyChar = DelimiterChar AndAlso (pos = pos1 OrElse pos = pos2)) Then
+            e.Handled = True
+            ErrStatus(IIf(ErrMessageNumericOnly = "", "Only digits and " & DelimiterChar & "!", ErrMessageNumericOnly))
+        End If
     End Sub
 
 	''' <summary>

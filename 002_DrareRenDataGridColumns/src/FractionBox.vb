@@ -17,7 +17,27 @@ Partial Public Class FractionBox
 
 	End Sub
 
-    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    ''' <summary>
+    ''' Records the move that the hosted box's key down then makes, before the box sees the key.
+    ''' </summary>
+    Protected Overrides Function ProcessKeyPreview(ByRef m As System.Windows.Forms.Message) As Boolean
+        If m.Msg = &H100 Then 'WM_KEYDOWN
+            Select Case m.WParam.ToInt32
+                Case Keys.PageUp : m_runOnceCellControl = "PAGE UP"
+                Case Keys.PageDown : m_runOnceCellControl = "PAGE DOWN"
+                Case Keys.End : m_runOnceCellControl = "END"
+                Case Keys.Home : m_runOnceCellControl = "HOME"
+                Case Keys.Enter : m_runOnceCellControl = "ENTER"
+                Case Keys.Up : m_runOnceCellControl = "UP"
+                Case Keys.Tab : m_runOnceCellControl = "TAB"
+                Case Keys.Down : m_runOnceCellControl = "DOWN"
+            End Select
+        End If
+        ' Like DateTimeBox, never consumes the key, so the box's key down handles it.
+        Return False
+    End Function
+
+    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles box.KeyDown
 
         Try
             'physically move the cell. 

@@ -73,7 +73,12 @@ Namespace DrareRen.DataGridColumns
         ''' </summary>
         Public FractionsCode(,) As Object
 
-        Private Sub FractionTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Sub New()
+            MyBase.New()
+            InitializeComponent()
+        End Sub
+
+        Private Sub FractionTextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
             Try
                 Dim I As Integer
 

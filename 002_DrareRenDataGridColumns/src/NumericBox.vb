@@ -7,6 +7,11 @@ Public Class NumericBox
     Private boxText As String
     Private boxFlag As Boolean
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
 End Class
 
 End Namespace

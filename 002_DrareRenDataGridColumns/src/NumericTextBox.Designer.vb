@@ -13,6 +13,11 @@ Partial Class NumericTextBox
     End Sub
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
     Private Sub InitializeComponent()
         ToolTip1 = New System.Windows.Forms.ToolTip()
         '

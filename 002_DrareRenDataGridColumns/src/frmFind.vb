@@ -102,7 +102,29 @@ Public Class frmFind
         End Set
     End Property
 
-    Private Sub DataGridF_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        appImages = New images
+    End Sub
+
+    ''' <summary>
+    ''' Keeps a previous find string in the find box's list.
+    ''' </summary>
+    Private Sub FindString(ByVal s As String)
+        If s <> "" AndAlso s <> savedFindString Then cbxFind.Items.Add(s)
+        savedFindString = s
+    End Sub
+
+    ''' <summary>
+    ''' Keeps a previous replace string in the replace box's list.
+    ''' </summary>
+    Private Sub FindReplaceString(ByVal s As String)
+        If s <> "" AndAlso s <> savedReplaceString Then cbxReplace.Items.Add(s)
+        savedReplaceString = s
+    End Sub
+
+    Private Sub DataGridF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             FindString("")
             FindReplaceString("")
@@ -161,6 +183,12 @@ Public Class frmFind
             m_f3pres = True
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub btnReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReplace.Click
+        ' As Replace All, but in mode 1: the caller replaces one match at a time.
+        btnReplaceAll_Click(sender, e)
+        m_findMode = 1
     End Sub
 
     Public Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind.Click

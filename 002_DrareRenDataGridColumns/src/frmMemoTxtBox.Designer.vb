@@ -44,5 +44,118 @@ Partial Class frmMemoTxtBox
     Friend WithEvents MenuEdit_2 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuEditFind As System.Windows.Forms.MenuItem
 
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.rchtbMemo = New System.Windows.Forms.RichTextBox()
+        Me.btnUndo = New System.Windows.Forms.PictureBox()
+        Me.btnCut = New System.Windows.Forms.PictureBox()
+        Me.btnCopy = New System.Windows.Forms.PictureBox()
+        Me.btnPaste = New System.Windows.Forms.PictureBox()
+        Me.btnFind = New System.Windows.Forms.PictureBox()
+        Me.btnReplace = New System.Windows.Forms.PictureBox()
+        Me.btnFont = New System.Windows.Forms.PictureBox()
+        Me.btnOk = New DrareRen.DataGridColumns.XPButton()
+        Me.btnCancel = New DrareRen.DataGridColumns.XPButton()
+        Me.BtnTips = New System.Windows.Forms.ToolTip(Me.components)
+        Me.dlgFont = New System.Windows.Forms.FontDialog()
+        Me.MenuItemEdit = New System.Windows.Forms.MenuItem()
+        Me.MenuEditUndo = New System.Windows.Forms.MenuItem()
+        Me.MenuEdit_1 = New System.Windows.Forms.MenuItem()
+        Me.MenuEditCut = New System.Windows.Forms.MenuItem()
+        Me.MenuEditCopy = New System.Windows.Forms.MenuItem()
+        Me.MenuEditPaste = New System.Windows.Forms.MenuItem()
+        Me.MenuEdit_2 = New System.Windows.Forms.MenuItem()
+        Me.MenuEditSelectAll = New System.Windows.Forms.MenuItem()
+        Me.MenuEdit_3 = New System.Windows.Forms.MenuItem()
+        Me.MenuEditFind = New System.Windows.Forms.MenuItem()
+        Me.MenuEditFindNext = New System.Windows.Forms.MenuItem()
+        Me.MenuEditReplace = New System.Windows.Forms.MenuItem()
+        Me.MenuEdit_4 = New System.Windows.Forms.MenuItem()
+        Me.MenuEditFont = New System.Windows.Forms.MenuItem()
+        Me.menuEdit = New System.Windows.Forms.ContextMenu()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MenuItemEdit
+        '
+        Me.MenuItemEdit.Text = "&Edit"
+        Me.MenuItemEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuEditUndo, Me.MenuEdit_1, Me.MenuEditCut, Me.MenuEditCopy, Me.MenuEditPaste, Me.MenuEdit_2, Me.MenuEditSelectAll, Me.MenuEdit_3, Me.MenuEditFind, Me.MenuEditFindNext, Me.MenuEditReplace, Me.MenuEdit_4, Me.MenuEditFont})
+        Me.MenuEditUndo.Text = "&Undo"
+        Me.MenuEdit_1.Text = "-"
+        Me.MenuEditCut.Text = "Cu&t"
+        Me.MenuEditCopy.Text = "&Copy"
+        Me.MenuEditPaste.Text = "&Paste"
+        Me.MenuEdit_2.Text = "-"
+        Me.MenuEditSelectAll.Text = "Select &All"
+        Me.MenuEdit_3.Text = "-"
+        Me.MenuEditFind.Text = "&Find..."
+        Me.MenuEditFindNext.Text = "Find &Next"
+        Me.MenuEditFindNext.Shortcut = System.Windows.Forms.Shortcut.F3
+        Me.MenuEditReplace.Text = "&Replace..."
+        Me.MenuEdit_4.Text = "-"
+        Me.MenuEditFont.Text = "F&ont..."
+        '
+        'menuEdit: the same items for the memo's context menu
+        '
+        Me.menuEdit.MergeMenu(Me.MenuItemEdit)
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.rchtbMemo)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Size = New System.Drawing.Size(392, 242)
+        '
+        'rchtbMemo
+        '
+        Me.rchtbMemo.ContextMenu = Me.menuEdit
+        Me.rchtbMemo.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.rchtbMemo.TabIndex = 0
+        '
+        'toolbar
+        '
+        Dim x As Integer = 4
+        For Each btn As System.Windows.Forms.PictureBox In New System.Windows.Forms.PictureBox() {Me.btnUndo, Me.btnCut, Me.btnCopy, Me.btnPaste, Me.btnFind, Me.btnReplace, Me.btnFont}
+            btn.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+            btn.Location = New System.Drawing.Point(x, 245)
+            btn.Size = New System.Drawing.Size(24, 24)
+            x += 28
+        Next
+        Me.BtnTips.SetToolTip(Me.btnUndo, "Undo")
+        Me.BtnTips.SetToolTip(Me.btnCut, "Cut")
+        Me.BtnTips.SetToolTip(Me.btnCopy, "Copy")
+        Me.BtnTips.SetToolTip(Me.btnPaste, "Paste")
+        Me.BtnTips.SetToolTip(Me.btnFind, "Find")
+        Me.BtnTips.SetToolTip(Me.btnReplace, "Replace")
+        Me.BtnTips.SetToolTip(Me.btnFont, "Font")
+        '
+        'btnOk
+        '
+        Me.btnOk.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
+        Me.btnOk.Location = New System.Drawing.Point(232, 245)
+        Me.btnOk.Size = New System.Drawing.Size(75, 24)
+        Me.btnOk.TabIndex = 1
+        Me.btnOk.Text = "OK"
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
+        Me.btnCancel.Location = New System.Drawing.Point(312, 245)
+        Me.btnCancel.Size = New System.Drawing.Size(75, 24)
+        Me.btnCancel.TabIndex = 2
+        Me.btnCancel.Text = "Cancel"
+        '
+        'frmMemoTxtBox
+        '
+        Me.ClientSize = New System.Drawing.Size(392, 273)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Panel1, Me.btnUndo, Me.btnCut, Me.btnCopy, Me.btnPaste, Me.btnFind, Me.btnReplace, Me.btnFont, Me.btnOk, Me.btnCancel})
+        Me.Menu = New System.Windows.Forms.MainMenu(New System.Windows.Forms.MenuItem() {Me.MenuItemEdit})
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Memo"
+        Me.Panel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+    End Sub
+
 End Class
 End Namespace

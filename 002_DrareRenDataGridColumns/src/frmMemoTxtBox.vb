@@ -36,7 +36,13 @@ Public Class frmMemoTxtBox
     Private MemoFontStyle As String
     Private MemoFontSize As String
 
-    Private Sub frmMemoTxtBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        images = New images
+    End Sub
+
+    Private Sub frmMemoTxtBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         btnUndo.Top = Me.Height - 55
         btnPaste.Top = Me.Height - 55
         btnCopy.Top = Me.Height - 55
@@ -61,6 +67,10 @@ Public Class frmMemoTxtBox
         UndoString2 = rchtbMemo.Text
         UndoSelStart1 = 1
         UndoSelStart2 = 1
+        ' FontClick presets the font dialog from these.
+        MemoFontName = rchtbMemo.Font.Name
+        MemoFontStyle = rchtbMemo.Font.Style.ToString
+        MemoFontSize = CStr(CInt(rchtbMemo.Font.Size))
     End Sub
 
     Private Sub rchtbMemo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rchtbMemo.TextChanged
@@ -75,7 +85,7 @@ Public Class frmMemoTxtBox
         UndoSelStart2 = rchtbMemo.SelectionStart
     End Sub
 
-    Private Sub frmMemoTxtBox_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMemoTxtBox_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' Skipped until the form is visible; Load places the buttons for the first layout. The 55
         ' and 58 offsets keep the buttons in a strip below Panel1.
         If Me.Visible Then
@@ -140,6 +150,88 @@ Public Class frmMemoTxtBox
             End If
         End With
     End Sub
+
+    Private Sub MenuEditFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEditFind.Click
+        FindClick("Find")
+    End Sub
+
+    Private Sub MenuEditReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEditReplace.Click
+        FindClick("Replace")
+    End Sub
+
+    ''' <summary>
+    ''' Runs the search last asked for in the find dialog, or opens the dialog when none was asked.
+    ''' Mode 0 selects the next match from the caret (upwards with FindUp_), mode 1 replaces the
+    ''' selected match (first finding one when none is selected) and selects the next, and mode 2
+    ''' replaces every match.
+    ''' </summary>
+    Private Sub MenuEditFindNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEditFindNext.Click
+        If Not F3pres_ Then
+            FindClick("Find")
+            Exit Sub
+        End If
+        Dim cmp As StringComparison = IIf(FindCase_, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase)
+        With rchtbMemo
+            If FindMode_ = 2 Then
+                FindFound_ = .Text.IndexOf(FindString_, cmp) >= 0
+                If FindFound_ Then .Text = Replace(.Text, FindString_, FindReplaceString_, 1, -1, IIf(FindCase_, CompareMethod.Binary, CompareMethod.Text))
+            Else
+                If FindMode_ = 1 Then
+                    FindFound_ = String.Equals(.SelectedText, FindString_, cmp)
+                    If Not FindFound_ Then FindNextMatch(cmp)
+                    If FindFound_ Then .SelectedText = FindReplaceString_
+                End If
+                If FindMode_ = 0 OrElse FindFound_ Then FindNextMatch(cmp)
+            End If
+        End With
+        If Not FindFound_ Then MessageBox.Show("Cannot find """ & FindString_ & """.", Me.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Selects the next match after the selection, or with FindUp_ the last one before it.
+    ''' </summary>
+    Private Sub FindNextMatch(ByVal cmp As StringComparison)
+        Dim pos As Integer = -1
+        With rchtbMemo
+            If Not FindUp_ Then
+                pos = .Text.IndexOf(FindString_, .SelectionStart + .SelectionLength, cmp)
+            ElseIf .SelectionStart > 0 Then
+                pos = .Text.LastIndexOf(FindString_, Math.Min(.SelectionStart + FindString_.Length - 2, .TextLength - 1), cmp)
+            End If
+            FindFound_ = pos >= 0
+            If FindFound_ Then
+                .Select(pos, FindString_.Length)
+                FindLast_ = pos
+            End If
+        End With
+    End Sub
+
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        Changed = True
+        Close()
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Close()
+    End Sub
+
+    ''' <summary>
+    ''' Enables each item of the Edit menu or the context menu as its toolbar button's Tag says.
+    ''' </summary>
+    Private Sub menu_Popup(ByVal menu As Menu)
+        ' One entry per item, in the menu's order; Nothing for separators and Select All.
+        Dim buttons() As PictureBox = {btnUndo, Nothing, btnCut, btnCopy, btnPaste, Nothing, Nothing, Nothing, btnFind, btnFind, btnReplace, Nothing, btnFont}
+        For i As Integer = 0 To menu.MenuItems.Count - 1
+            If buttons(i) IsNot Nothing Then menu.MenuItems(i).Enabled = (buttons(i).Tag = "1")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The FontStyle that FontStyle.ToString wrote, as "Bold, Italic".
+    ''' </summary>
+    Private Function FontValue(ByVal text As String) As FontStyle
+        Return [Enum].Parse(GetType(FontStyle), text)
+    End Function
 
     Private Sub MenuEditFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEditFont.Click
         rchtbMemo.Font = FontClick()
