@@ -117,6 +117,17 @@ Public Class MemoEditorTests
     End Sub
 
     <Fact>
+    Public Sub SelectingTextEnablesCutAndCopyWithAnEmptyClipboard()
+        Clipboard.Clear()
+        Open("hello world")
+        memo.MenuEditSelectAll.PerformClick()
+        GridHost.Settle()
+
+        Assert.Equal("1", memo.btnCut.Tag)
+        Assert.Equal("1", memo.btnCopy.Tag)
+    End Sub
+
+    <Fact>
     Public Sub FontDialogSetsTheMemoFont()
         Open("one")
         Using GridHost.OnDialog(Of Form)(
@@ -178,6 +189,17 @@ Public Class MemoEditorTests
 
         Assert.True(openAfterFind)
         Assert.False(d.Result)
+    End Sub
+
+    <Fact>
+    Public Sub FindDialogShowsBothCheckBoxesInFindMode()
+        Using d As New frmFind With {.Text = "Find"}
+            d.Show()
+            Application.DoEvents()
+
+            Assert.True(d.ClientRectangle.Contains(d.chbUp.Bounds))
+            Assert.True(d.ClientRectangle.Contains(d.chbMatch.Bounds))
+        End Using
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

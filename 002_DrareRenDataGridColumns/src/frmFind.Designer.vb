@@ -69,7 +69,7 @@ Partial Class frmFind
         '
         'chbUp
         '
-        Me.chbUp.Location = New System.Drawing.Point(8, 92)
+        Me.chbUp.Location = New System.Drawing.Point(136, 68)
         Me.chbUp.Size = New System.Drawing.Size(120, 20)
         Me.chbUp.TabIndex = 3
         Me.chbUp.Text = "Search up"

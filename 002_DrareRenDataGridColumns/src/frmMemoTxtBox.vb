@@ -389,7 +389,7 @@ Public Class frmMemoTxtBox
                 ' Checked on every selection change because no clipboard event is handled.
                 ' Clipboard access can throw while another process holds it; the Catch then leaves
                 ' all three buttons as they were.
-                If Clipboard.GetDataObject.GetDataPresent(DataFormats.Text) Then
+                If Clipboard.ContainsData(DataFormats.Text) Then
                     btnPaste.Image = images.StringImage(images.gifPaste)
                     btnPaste.Tag = "1"
                 Else
