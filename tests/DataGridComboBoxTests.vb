@@ -91,16 +91,15 @@ Public Class DataGridComboBoxTests
             cb.SelectedIndex = 0
             CallDictionary(h,
                 Sub(dlg)
-                    Dim cm = CType(dlg.BindingContext(dlg.Grid.DataSource), CurrencyManager)
-                    cm.AddNew()
-                    CType(cm.Current, DataRowView)("name") = "Lyon"
+                    Press(Keys.Down, Keys.Down, Keys.Down, Keys.Down, Keys.Down)
+                    Type("lyon")
                     Press(Keys.Enter)
                 End Sub)
 
             Dim added = cities.Rows(5)
-            Assert.Equal({6L, "Lyon", "c7"}, added.ItemArray)
+            Assert.Equal({6L, "lyon", "c7"}, added.ItemArray)
             Assert.Equal(6, cb.AutoincrementLastValue)
-            Assert.Equal("Lyon", cb.Text)
+            Assert.Equal("lyon", cb.Text)
             Assert.Equal(DataRowState.Unchanged, added.RowState)
         End Using
     End Sub

@@ -148,11 +148,12 @@ Public Class frmDG
     End Sub
 
     ''' <summary>
-    ''' Ends any edit, then returns the current row's index in Tbl.Rows (the grid's own order
-    ''' differs after sorting) and closes.
+    ''' Commits the cell being edited and ends the row's edit, then returns the current row's
+    ''' index in Tbl.Rows (the grid's own order differs after sorting) and closes.
     ''' </summary>
     Private Sub PickCurrentRow()
         Dim cm As CurrencyManager = BindingContext(Grid.DataSource)
+        Grid.EndEdit(Grid.TableStyles(0).GridColumnStyles(Grid.CurrentCell.ColumnNumber), Grid.CurrentCell.RowNumber, False)
         cm.EndCurrentEdit()
         If cm.Position >= 0 Then ReturnRow = Tbl.Rows.IndexOf(CType(cm.Current, DataRowView).Row)
         Close()
