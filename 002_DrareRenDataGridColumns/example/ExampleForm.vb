@@ -55,14 +55,25 @@ Public Class ExampleForm
         buttons.Controls.Add(NewButton("Memo...", AddressOf ShowMemo))
         buttons.Controls.Add(NewButton("Find...", Sub() Call New frmFind With {.Text = "Replace"}.ShowDialog(Me)))
         buttons.Controls.Add(NewButton("Notice...", Sub() Call New frmVistaEvaluation With {.curAppName = "Example"}.ShowDialog(Me)))
+        ' The combo's HotKey does not reach it, so the host opens the dictionary: the focus first, as
+        ' the combo's Enter handler reads its table.
+        buttons.Controls.Add(NewButton("Dictionary...",
+            Sub()
+                city.Focus()
+                city.DataGridComboBoxCallDictionary(city)
+            End Sub))
         Controls.Add(buttons)
     End Sub
 
-    ''' <summary>Places each editor inside the grid, over its column's cell of the first row.</summary>
+    ''' <summary>
+    ''' Places each editor inside the grid, over its column's cell of the first row and in front of
+    ''' the grid's own cell text box.
+    ''' </summary>
     Private Sub ExampleForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         For column = 0 To editors.Length - 1
             grid.Controls.Add(editors(column))
             editors(column).Bounds = grid.GetCellBounds(0, column)
+            editors(column).BringToFront()
         Next
     End Sub
 
