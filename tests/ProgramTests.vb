@@ -25,7 +25,7 @@ Public Class ProgramTests
     <InlineData(False, "b", "/nosplash")>
     <InlineData(True, "a", "/hide")>
     <InlineData(True, "/nosplash", "/hide")>
-    <InlineData(True, "x/hidey")>
+    <InlineData(False, "x/hidey")>
     Public Sub StartOpensMainWindowMinimizedOnlyWithHide(ByVal hidden As Boolean, ByVal ParamArray args As String())
         Dim state = RunUntilShown(args)
 

@@ -62,9 +62,9 @@ Partial Friend Class WinFormsApplication
                 Exit Do
             End Try
         Loop
-        ' Matches the hide text anywhere in the joined string, e.g. arguments "a" and "b" give "a
-        ' b ", so part of a longer argument also counts.
-        If (InStr(ComLineArgs, My.Resources.Hide)) > 0 Then FeatureFlags.DebugMode = True
+        ' Matches the hide switch as a whole argument anywhere in the joined string, e.g.
+        ' arguments "a" and "/hide" give "a /hide ", so part of a longer argument does not count.
+        If (InStr(" " & ComLineArgs, " " & My.Resources.Hide & " ")) > 0 Then FeatureFlags.DebugMode = True
         If FeatureFlags.DebugMode Then
             My.Forms.MainWindow.WindowState = FormWindowState.Minimized
         End If
