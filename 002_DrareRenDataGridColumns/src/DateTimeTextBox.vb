@@ -505,7 +505,8 @@ Namespace DrareRen.DataGridColumns
     ''' tt.SetToolTip.
     ''' </summary>
     Private Sub SetupToolTip()
-        tt = New ToolTip
+        components = New System.ComponentModel.Container
+        tt = New ToolTip(components)
 
         Me.ResumeLayout()
     End Sub

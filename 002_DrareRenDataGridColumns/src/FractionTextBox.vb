@@ -288,7 +288,8 @@ Namespace DrareRen.DataGridColumns
         End Sub
         Private sDesign As System.ComponentModel.Container
         Private Sub InitializeComponent()
-            Me.ttpMessage = New System.Windows.Forms.ToolTip
+            Me.sDesign = New System.ComponentModel.Container
+            Me.ttpMessage = New System.Windows.Forms.ToolTip(Me.sDesign)
             Me.ResumeLayout()
 
         End Sub

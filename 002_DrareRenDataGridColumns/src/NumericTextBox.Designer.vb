@@ -19,7 +19,8 @@ Partial Class NumericTextBox
     End Sub
 
     Private Sub InitializeComponent()
-        ToolTip1 = New System.Windows.Forms.ToolTip()
+        components = New System.ComponentModel.Container()
+        ToolTip1 = New System.Windows.Forms.ToolTip(components)
         '
         'NumericTextBox
         '
