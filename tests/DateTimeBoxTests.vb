@@ -129,6 +129,24 @@ Public Class DateTimeBoxTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' "(" has the code of the Down key; typed on the real keyboard, it moves no cell.
+    ''' </summary>
+    <Fact>
+    Public Sub ATypedCharacterMovesNoCell()
+        Dim db = NewBox(Stencils.DDMMYYYY)
+        Using h As New GridHost(db)
+            h.Grid.CurrentCell = New DataGridCell(5, 1)
+            GridHost.Focus(db.box)
+            Process.Start("xdotool", "type (").WaitForExit()
+            GridHost.Settle()
+            GridHost.Focus(db)
+
+            Assert.Equal("Only digits and /!", GridHost.Tip(db.box, "tt"))
+            Assert.Equal(New DataGridCell(5, 1), h.Grid.CurrentCell)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PageDownMovesAScreenOfRows()
         Dim db = NewBox(Stencils.DDMMYYYY)

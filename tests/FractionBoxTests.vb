@@ -13,14 +13,31 @@ Public Class FractionBoxTests
     End Function
 
     <Fact>
-    Public Sub TypingInsertsTheDelimiter()
+    Public Sub TypingInsertsTheDelimiterAndRaisesTheBoxEvents()
         Dim fb = NewBox()
+        Dim events As String = ""
+        AddHandler fb.box.KeyPress, Sub(s, e) events &= e.KeyChar
+        AddHandler fb.box.LostFocus, Sub(s, e) events &= "|"
         Using h As New GridHost(fb)
             GridHost.Focus(fb.box)
             Type("123ab")
             h.Leave()
 
             Assert.Equal("123-ab", fb.box.Text)
+            Assert.Equal("123ab|", events)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FiveFullSegmentsAreKeptOnFocusLoss()
+        Dim fb = NewBox()
+        fb.box.FractionsCode = New Object(4, 1) {{"N", 1}, {"N", 1}, {"L", 1}, {"N", 1}, {"N", 2}}
+        Using h As New GridHost(fb)
+            GridHost.Focus(fb.box)
+            Type("12a456")
+            h.Leave()
+
+            Assert.Equal("1-2-a-4-56", fb.box.Text)
         End Using
     End Sub
 

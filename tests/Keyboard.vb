@@ -39,9 +39,9 @@ Friend Module Keyboard
         Next
     End Sub
 
-    ''' <summary>Clicks the left mouse button at (2, 2) in the control.</summary>
-    Public Sub Click(ByVal c As Control)
-        Send(c.Handle, &H201, 1, &H20002)
-        Send(c.Handle, &H202, 0, &H20002)
+    ''' <summary>Clicks the left mouse button at (x, 2) in the control.</summary>
+    Public Sub Click(ByVal c As Control, Optional ByVal x As Integer = 2)
+        Send(c.Handle, &H201, 1, &H20000 Or x)
+        Send(c.Handle, &H202, 0, &H20000 Or x)
     End Sub
 End Module

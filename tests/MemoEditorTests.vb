@@ -142,6 +142,20 @@ Public Class MemoEditorTests
     End Sub
 
     <Fact>
+    Public Sub FontDialogOpensBeforeTheMemoIsShown()
+        Dim font As Font
+        Using GridHost.OnDialog(Of Form)(
+            Sub(dialog)
+                memo.dlgFont.Font = New Font(FontFamily.GenericSerif, 14)
+                dialog.Close()
+            End Sub)
+            font = memo.FontClick()
+        End Using
+
+        Assert.Equal(14, font.Size)
+    End Sub
+
+    <Fact>
     Public Sub CancelClosesWithoutChanged()
         Open("one")
         memo.btnCancel.PerformClick()

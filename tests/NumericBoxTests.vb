@@ -35,6 +35,20 @@ Public Class NumericBoxTests
     End Sub
 
     <Fact>
+    Public Sub AFullFractionRefusesADigitTypedRightAfterTheDelimiter()
+        Dim nb As New NumericBox
+        nb.box.DecimalLength = 2
+        Using h As New GridHost(nb)
+            GridHost.Focus(nb.box)
+            Type("1.23")
+            Click(nb.box, nb.box.GetPositionFromCharIndex(2).X)
+            Type("4")
+
+            Assert.Equal("1.23", nb.box.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub KeyUpRevertsAKeyThatPassesMaxValue()
         Dim nb As New NumericBox
         nb.box.MaxValue = 100
@@ -68,6 +82,19 @@ Public Class NumericBoxTests
             h.Leave()
 
             Assert.Equal(expected, nb.box.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FocusLossBeforeAnyKeyKeepsAWholeNumber()
+        Dim nb As New NumericBox
+        nb.box.DecimalLength = 2
+        nb.box.Text = "123456"
+        Using h As New GridHost(nb)
+            GridHost.Focus(nb.box)
+            h.Leave()
+
+            Assert.Equal("123456", nb.box.Text)
         End Using
     End Sub
 

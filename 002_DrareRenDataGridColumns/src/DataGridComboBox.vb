@@ -401,9 +401,9 @@ Public Class DataGridComboBox
                 brushDefaultBack = New SolidBrush(Me.BackColor)
                 Bpen = New Pen(Color.White, 2)
                 g.FillRectangle(brushDefaultBack, Me.ClientRectangle)
-                ' After any paint ButtonColor reads LightBlue, while the button keeps the brush
-                ' from the last ButtonColor set.
-                m_clrColor = Color.LightBlue
+                ' ButtonColor reads LightBlue until one is set; the button is filled with the
+                ' brush of the last ButtonColor set.
+                If m_clrColor.IsEmpty Then m_clrColor = Color.LightBlue
                 'Update 2.5.1 - Appearance of button on combobox
                 rectButton = New Rectangle(Me.Width - 15, 3, 12, Me.Height - 6)
                 g.FillRectangle(brushDefaultButton, rectButton)
@@ -428,6 +428,11 @@ Public Class DataGridComboBox
                 End If
 
                 g.FillPath(brushDefaultFore, gp)
+                brushDefaultFore.Dispose()
+                brushDefaultBack.Dispose()
+                gp.Dispose()
+                Bpen.Dispose()
+                g.Dispose()
             Case Else
 
         End Select

@@ -26,9 +26,13 @@ Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
         AMPM.Text = IIf(AMPM.Text = "AM", "PM", "AM")
     End Sub
 
+    ''' <summary>
+    ''' A key moves on its key up message, which comes after the preview of its key down set
+    ''' forNavigation; its character message carries a character code, not a key.
+    ''' </summary>
     Protected Overrides Function ProcessKeyPreview(ByRef m As System.Windows.Forms.Message) As Boolean
         Try
-            If (box.forNavigation) Then
+            If (box.forNavigation) AndAlso m.Msg = &H101 Then 'WM_KEYUP
                 Select Case m.WParam.ToInt32
                     Case 13 'enter
                         MyBase.Finalize()
@@ -165,6 +169,7 @@ Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
                 _dir = ""
             End If
         Catch ex As System.Exception
+            _dir = ""
         End Try
     End Sub
 End Class

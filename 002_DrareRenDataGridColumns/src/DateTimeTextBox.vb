@@ -172,7 +172,7 @@ Namespace DrareRen.DataGridColumns
         ' Saves the text on entry; OnLostFocus restores this value when the new text fails a
         ' check.
         txtWas = Me.Text
-
+        MyBase.OnGotFocus(e)
     End Sub
 
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
@@ -192,10 +192,10 @@ Namespace DrareRen.DataGridColumns
             If Stencil = Stencils.HHMM12 OrElse Stencil = Stencils.HHMM24 OrElse _
                 Stencil = Stencils.HHMMSS12 OrElse Stencil = Stencils.HHMMSS24 Then
 
-                ' Hours sit at positions 0-1. The limit is 12 for 12-hour stencils and 24
+                ' Hours sit at positions 0-1. The limit is 12 for 12-hour stencils and 23
                 ' otherwise; the limit itself passes.
                 If CInt(Me.Text.Substring(0, 2)) > CInt(IIf(Stencil = Stencils.HHMM12 OrElse _
-                    Stencil = Stencils.HHMMSS12, 12, 24)) Then
+                    Stencil = Stencils.HHMMSS12, 12, 23)) Then
 
                     Me.Text = txtWas
                     Exit Sub
@@ -292,8 +292,13 @@ Namespace DrareRen.DataGridColumns
 
             End If
 
+        Catch ep As InvalidCastException
+            ' A full-length text with other characters than digits, as pasted.
+            Me.Text = txtWas
         Catch ep As Exception
 
+        Finally
+            MyBase.OnLostFocus(e)
         End Try
 
     End Sub
@@ -301,7 +306,7 @@ Namespace DrareRen.DataGridColumns
     Protected Overrides Sub OnKeyUp(ByVal e As System.Windows.Forms.KeyEventArgs)
 
         Me.TextBox_KeyUp(Me, e)
-
+        MyBase.OnKeyUp(e)
     End Sub
 
     Private maxLen As Integer
@@ -349,12 +354,12 @@ Namespace DrareRen.DataGridColumns
 
                     If CInt(Me.Text.Substring(0, 2)) > _
                         CInt(IIf(Stencil = Stencils.HHMM12 OrElse _
-                        Stencil = Stencils.HHMMSS12, 12, 24)) Then
+                        Stencil = Stencils.HHMMSS12, 12, 23)) Then
 
                         ErrStatus( _
                             IIf(ErrMessageMaxHours = "", "Not more than " & _
                             IIf(Stencil = Stencils.HHMM12 OrElse _
-                            Stencil = Stencils.HHMMSS12, "12", "24") & "!", ErrMessageMaxHours))
+                            Stencil = Stencils.HHMMSS12, "12", "23") & "!", ErrMessageMaxHours))
 
                     End If
 
@@ -518,6 +523,7 @@ Namespace DrareRen.DataGridColumns
     ''' Each keystroke goes to the checker for the current stencil.
     ''' </summary>
     Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+        MyBase.OnKeyPress(e)
         Try
 
             If Stencil = Stencils.DDMMYY OrElse Stencil = Stencils.DDMMYYYY OrElse _

@@ -61,13 +61,13 @@ Partial Public Class FractionBox
                     Case "ENTER"
                         ' Enter and Tab are passed back to the grid as keystrokes, and the cell
                         ' move below is skipped.
-                        SendKeys.Send(Keys.Enter)
+                        SendKeys.Send("{ENTER}")
                         m_runOnceCellControl = ""
                         Exit Try
                     Case "UP"
                         rowCount = rowCount - 1
                     Case "TAB"
-                        SendKeys.Send(Keys.Tab)
+                        SendKeys.Send("{TAB}")
                         m_runOnceCellControl = ""
                         Exit Try
                     Case "DOWN"

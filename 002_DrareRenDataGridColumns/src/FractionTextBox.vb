@@ -85,10 +85,10 @@ Namespace DrareRen.DataGridColumns
                 MaxLength_ = 0
                 For I = 1 To 5
                     ' MaxLength_ is each segment's length plus one delimiter, minus the trailing
-                    ' delimiter after the last segment. For example, lengths 3 and 2 give 4 + 3 -
-                    ' 1 = 6, as in "abc-de".
+                    ' delimiter after the last segment, the fifth or the one before a row with no
+                    ' length. For example, lengths 3 and 2 give 4 + 3 - 1 = 6, as in "abc-de".
                     MaxLength_ = MaxLength_ + (FractionsCode(I - 1, 1) + 1)
-                    If FractionsCode(I, 1) = Nothing Then
+                    If I = 5 OrElse FractionsCode(I, 1) = Nothing Then
                         MaxLength_ = MaxLength_ - 1
                         Exit Sub
                     Else
@@ -102,7 +102,7 @@ Namespace DrareRen.DataGridColumns
         Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
             ' Saved so OnLostFocus can restore this value when the edit fails validation.
             StartString = Me.Text
-
+            MyBase.OnGotFocus(e)
         End Sub
         Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
 
@@ -167,12 +167,14 @@ Namespace DrareRen.DataGridColumns
                 Next
             Catch teg As Exception
 
+            Finally
+                MyBase.OnLostFocus(e)
             End Try
 
         End Sub
         Protected Overrides Sub OnKeyUp(ByVal e As System.Windows.Forms.KeyEventArgs)
             Me.FractionTextBox_KeyUp(Me, e)
-
+            MyBase.OnKeyUp(e)
         End Sub
         Private Sub FractionTextBox_KeyUp(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -217,7 +219,7 @@ Namespace DrareRen.DataGridColumns
                     FracLength = 0
                     For I = 1 To 5
                         If FracLength + FractionsCode(I - 1, 1) < MaxLength_ Then
-                            If Text.Substring(FracLength + FractionsCode(I - 1, 1) + 1, 1) <> DelimiterChar_ Then
+                            If Text.Substring(FracLength + FractionsCode(I - 1, 1), 1) <> DelimiterChar_ Then
                                 ' Puts the delimiter at index FracLength plus the segment length,
                                 ' replacing the character there, so Text keeps the same length.
                                 Text = Text.Substring(0, FracLength + FractionsCode(I - 1, 1)) & DelimiterChar_ & Text.Substring(FracLength + FractionsCode(I - 1, 1) + 1)
@@ -295,6 +297,7 @@ Namespace DrareRen.DataGridColumns
         End Sub
 
         Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
             ' With no delimiter set, "-" is used from the first key press onward.
             If DelimiterChar_ = "" Then DelimiterChar_ = "-"
             Dim Len1, DelimChar1 As Integer, strTyp As String, OK As Boolean
@@ -377,8 +380,8 @@ Namespace DrareRen.DataGridColumns
                             Else
 
                                 ' From the second segment on, auto-insertion needs a delimiter
-                                ' already present in the text.
-                                If DelimChar1 > -1 And NowState.Value = FractionsCode(1, 1) And OldState.Value = 1 Then
+                                ' already present in the text, and a key inserts only once.
+                                If DelimChar1 > -1 And NowState.Value = FractionsCode(1, 1) And OldState.Value = 1 And Not e.Handled Then
                                     If e.KeyChar <> DelimiterChar_ Then
                                         AppendText(e.KeyChar.ToString())
                                         AppendText(DelimiterChar_)
@@ -392,7 +395,7 @@ Namespace DrareRen.DataGridColumns
                                     End If
                                 Else
 
-                                    If DelimChar1 > -1 And NowState.Value = FractionsCode(2, 1) And OldState.Value = 2 Then
+                                    If DelimChar1 > -1 And NowState.Value = FractionsCode(2, 1) And OldState.Value = 2 And Not e.Handled Then
                                         If e.KeyChar <> DelimiterChar_ Then
                                             AppendText(e.KeyChar.ToString())
                                             AppendText(DelimiterChar_)
@@ -406,7 +409,7 @@ Namespace DrareRen.DataGridColumns
                                         End If
                                     Else
 
-                                        If DelimChar1 > -1 And NowState.Value = FractionsCode(3, 1) And OldState.Value = 3 Then
+                                        If DelimChar1 > -1 And NowState.Value = FractionsCode(3, 1) And OldState.Value = 3 And Not e.Handled Then
                                             If e.KeyChar <> DelimiterChar_ Then
                                                 AppendText(e.KeyChar.ToString())
                                                 AppendText(DelimiterChar_)

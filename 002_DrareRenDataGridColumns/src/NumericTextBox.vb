@@ -106,6 +106,7 @@ Public Class NumericTextBox
     Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
         ' Snapshot that OnLostFocus restores when the final value breaks a limit.
         TextSave = Me.Text
+        MyBase.OnGotFocus(e)
     End Sub
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
         Try
@@ -118,7 +119,9 @@ Public Class NumericTextBox
             Else
                 If Me.DecimalLength <> 0 Then
                     Dim t1 As Integer
-                    t1 = InStr(Me.Text, DelimiterChars)
+                    ' Before the first key press sets it, the delimiter is the "." that it
+                    ' defaults to.
+                    t1 = InStr(Me.Text, IIf(DelimiterChars = "", ".", DelimiterChars))
                     If t1 > 0 Then
                         If Me.Text.Length - t1 > Me.DecimalLength Then
                             ' InStr is 1-based, so this keeps the delimiter plus DecimalLength
@@ -134,12 +137,15 @@ Public Class NumericTextBox
                 End If
             End If
         Catch ex As Exception
+        Finally
+            MyBase.OnLostFocus(e)
         End Try
     End Sub
 
 
     Protected Overrides Sub OnKeyUp(ByVal e As System.Windows.Forms.KeyEventArgs)
         NumericTextBox_KeyUp(Me, e)
+        MyBase.OnKeyUp(e)
 
     End Sub
 
@@ -192,6 +198,7 @@ Public Class NumericTextBox
         ToolTip1.SetToolTip(Me, "")                     ' Изменение уведомления
     End Sub
     Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        MyBase.OnKeyPress(e)
         Try
             ' Clears the previous warning so it does not outlive the key that caused it.
             ToolTip1.SetToolTip(Me, "")                     ' Изменение уведомления
@@ -202,7 +209,8 @@ Public Class NumericTextBox
             CharData3.String1 = -1                       'Обновление  переменной, содержащей индекс разделителя целой и дробной части 
             Try
                 ' Counts the digits after the last delimiter left of the caret. For "12.34" with
-                ' the caret at 5, 5 - 2 - 1 = 2.
+                ' the caret at 5, 5 - 2 - 1 = 2. The 1-based InStr is the caret position right
+                ' after the delimiter.
                 CharData2.String1 = Me.TextLength - Mid(Me.Text, 1, Me.SelectionStart).LastIndexOf(DelimiterChars) - 1
                 CharData3.String1 = InStr(Me.Text, DelimiterChars)
             Catch Exp As Exception
@@ -228,7 +236,7 @@ Public Class NumericTextBox
                 If Me.DecimalLength <> 0 And CharData3.String1 > 0 Then
                     ' Refuses input right of the delimiter once the fraction is full. Input left
                     ' of it still goes through.
-                    If (CharData2.String1) >= Me.DecimalLength And Me.SelectionStart > CharData3.String1 Then
+                    If (CharData2.String1) >= Me.DecimalLength And Me.SelectionStart >= CharData3.String1 Then
                         e.Handled = True                 ' Текущий символ не бутем брать 
                         ComputeError(IIf(ErrMessageDigits = "", "Вы достигли предела допустимой длины числа после запятой = " & CStr(Me.DecimalLength) & ".", ErrMessageDigits))
                         Exit Sub

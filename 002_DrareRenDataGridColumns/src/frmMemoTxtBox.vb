@@ -149,6 +149,7 @@ Public Class frmMemoTxtBox
                 MenuEditFindNext.PerformClick()
             End If
         End With
+        Fnd.Dispose()
     End Sub
 
     Private Sub MenuEditFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEditFind.Click
@@ -254,9 +255,9 @@ Public Class frmMemoTxtBox
         Dim dlgFont As FontDialog
         Try
             dlgFont = Me.dlgFont
-            ' If the stored name, size or style is missing or invalid, this throws. FontClick then
-            ' returns Nothing.
-            dlgFont.Font = New Font(MemoFontName, CInt(MemoFontSize), FontValue(MemoFontStyle))
+            ' Before Load stores the name, size and style, the dialog starts from the memo's font.
+            ' If a stored one is invalid, this throws. FontClick then returns Nothing.
+            dlgFont.Font = If(MemoFontName Is Nothing, rchtbMemo.Font, New Font(MemoFontName, CInt(MemoFontSize), FontValue(MemoFontStyle)))
             ' The result isn't checked. On cancel the dialog's font is still the preset one, so
             ' the text box keeps its font.
             dlgFont.ShowDialog()
@@ -272,7 +273,7 @@ Public Class frmMemoTxtBox
 
     Private Sub btnCut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCut.Click
         If sender.Tag = "1" Then SendKeys.Send("^X")
-        btnCut.Image = images.StringImage(images.gifCut)
+        If btnCut.Tag = "1" Then btnCut.Image = images.StringImage(images.gifCut)
     End Sub
 
     Private Sub btnCut_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCut.MouseEnter
