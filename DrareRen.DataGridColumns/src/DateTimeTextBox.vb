@@ -465,29 +465,29 @@ Namespace DrareRen.DataGridColumns
 
                     If Stencil = Stencils.MMDDYY OrElse Stencil = Stencils.MMDDYYYY Then
 
-                        day = CInt(Me.Text.Substring(0, 2))
-                        mon = CInt(Me.Text.Substring(3, 2))
+                        mon = CInt(Me.Text.Substring(0, 2))
+                        day = CInt(Me.Text.Substring(3, 2))
                         yr = CInt(Me.Text.Substring(6))
 
                     ElseIf Stencil = Stencils.DDMMYY OrElse Stencil = Stencils.DDMMYYYY Then
 
-                        day = CInt(Me.Text.Substring(3, 2))
-                        mon = CInt(Me.Text.Substring(0, 2))
+                        mon = CInt(Me.Text.Substring(3, 2))
+                        day = CInt(Me.Text.Substring(0, 2))
                         yr = CInt(Me.Text.Substring(6))
 
                     ElseIf Stencil = Stencils.YYYYMMDD Then
 
-                        day = CInt(Me.Text.Substring(5, 2))
-                        mon = CInt(Me.Text.Substring(8, 2))
+                        mon = CInt(Me.Text.Substring(5, 2))
+                        day = CInt(Me.Text.Substring(8, 2))
                         yr = CInt(Me.Text.Substring(0, 4))
 
                     End If
 
-                    If Not ValidMonthDay(day, mon, yr) Then
+                    If Not ValidMonthDay(mon, day, yr) Then
 
                         ErrStatus( _
                             IIf(ErrMessageRightDay = "", "Make sure this month has that day: " & _
-                            CStr(mon) & "!", ErrMessageRightDay))
+                            CStr(day) & "!", ErrMessageRightDay))
 
                         Exit Sub
 
