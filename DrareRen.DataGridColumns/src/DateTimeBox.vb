@@ -14,7 +14,7 @@ Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
     ''' Set when Home, End or Left is pressed with the caret at the start, or Right with the caret
     ''' at the end; the next such key then moves the cell.
     ''' </summary>
-    Private _dir2 As Boolean
+    Private _atEdge As Boolean
 
     Public Sub New()
         MyBase.New()
@@ -34,92 +34,86 @@ Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
         Try
             If (box.forNavigation) AndAlso m.Msg = &H101 Then 'WM_KEYUP
                 Select Case m.WParam.ToInt32
-                    Case 13 'enter
+                    Case Keys.Enter
                         MyBase.Finalize()
                         Dim dg As DataGrid = Parent
-                        Dim i As DataGridCell
-                        i = dg.CurrentCell
                         ' Enter moves right, or down from the last visible column.
-                        If i.ColumnNumber + 1 <> dg.VisibleColumnCount Then
+                        If dg.CurrentCell.ColumnNumber + 1 <> dg.VisibleColumnCount Then
                             _dir = "RIGHT"
                         Else
                             _dir = "DOWN"
                         End If
-                    Case 27 'esc
+                    Case Keys.Escape
                         MyBase.Finalize()
                         _dir = ""
-                    Case 33 'page up
+                    Case Keys.PageUp
                         Dim dg As DataGrid = Parent
                         ' Page Up and Up only move when a row above exists.
                         If dg.CurrentRowIndex > 0 Then
                             MyBase.Finalize()
                             _dir = "PGUP"
                         End If
-                    Case 34 'page down
+                    Case Keys.PageDown
                         MyBase.Finalize()
                         _dir = "PGDN"
-                    Case 35 'end
-                        If _dir2 Then
+                    Case Keys.End
+                        If _atEdge Then
                             Dim dg As DataGrid = Parent
-                            Dim i As DataGridCell
-                            i = dg.CurrentCell
-                            If Not (i.ColumnNumber + 1 = dg.VisibleColumnCount) And box.SelectionStart >= box.TextLength Then
+                            If Not (dg.CurrentCell.ColumnNumber + 1 = dg.VisibleColumnCount) And box.SelectionStart >= box.TextLength Then
                                 MyBase.Finalize()
                                 _dir = "END"
                             End If
                         Else
                             If box.SelectionStart = 0 Then
-                                _dir2 = True
+                                _atEdge = True
                             End If
                         End If
-                    Case 36 'home
-                        If _dir2 Then
+                    Case Keys.Home
+                        If _atEdge Then
                             Dim dg As DataGrid = Parent
-                            Dim i As DataGridCell : i = dg.CurrentCell
-                            If i.ColumnNumber > 0 And box.SelectionStart = 0 Then
+                            If dg.CurrentCell.ColumnNumber > 0 And box.SelectionStart = 0 Then
                                 MyBase.Finalize()
                                 _dir = "HOME"
                             End If
                         Else
                             If box.SelectionStart = 0 Then
-                                _dir2 = True
+                                _atEdge = True
                             End If
                         End If
-                    Case 37 'left
-                        If _dir2 Then
+                    Case Keys.Left
+                        If _atEdge Then
                             Dim dg As DataGrid = Parent
-                            Dim i As DataGridCell : i = dg.CurrentCell
-                            If i.ColumnNumber > 0 And box.SelectionStart = 0 Then
+                            If dg.CurrentCell.ColumnNumber > 0 And box.SelectionStart = 0 Then
                                 MyBase.Finalize()
                                 _dir = "LEFT"
                             End If
                             ' Left and Right clear the flag after the second press; Home and End
                             ' keep it.
-                            _dir2 = False
+                            _atEdge = False
                         Else
                             If box.SelectionStart = 0 Then
-                                _dir2 = True
+                                _atEdge = True
                             End If
                         End If
-                    Case 38 'up
+                    Case Keys.Up
                         Dim dg As DataGrid = Parent
                         If dg.CurrentRowIndex > 0 Then
                             MyBase.Finalize()
                             _dir = "UP"
                         End If
-                    Case 39 'right
-                        If _dir2 Then
+                    Case Keys.Right
+                        If _atEdge Then
                             If box.SelectionStart >= box.TextLength Then
                                 MyBase.Finalize()
                                 _dir = "RIGHT"
                             End If
-                            _dir2 = False
+                            _atEdge = False
                         Else
                             If box.SelectionStart >= box.TextLength Then
-                                _dir2 = True
+                                _atEdge = True
                             End If
                         End If
-                    Case 40 'down
+                    Case Keys.Down
                         MyBase.Finalize()
                         _dir = "DOWN"
                 End Select
@@ -137,8 +131,7 @@ Public Class DateTimeBox : Inherits System.Windows.Forms.UserControl
             If _dir <> "" Then
                 Dim dg As DataGrid = Parent
                 Dim i As Integer = dg.CurrentRowIndex
-                Dim j As DataGridCell = dg.CurrentCell
-                Dim c As Integer = j.ColumnNumber
+                Dim c As Integer = dg.CurrentCell.ColumnNumber
                 Select Case _dir
                     Case "PGUP"
                         ' With row 25 current and 10 visible rows, the target is row 15.
