@@ -53,15 +53,15 @@ Public Class DataGridComboBox
 
     'Update 2.5.0 for Grid as combobox
     Private Structure ComboSettings
-        Dim String1 As String
+        Dim Text As String
         Dim BackColor As Color
         Dim ForeColor As Color
         Dim DropDownForm As Boolean
         Dim Width As Integer
         Dim Height As Integer
         Dim ColumnHeadersVisible As Boolean
-        Sub New(ByVal String1 As String)
-            Me.String1 = String1
+        Sub New(ByVal text As String)
+            Me.Text = text
         End Sub
     End Structure
 
@@ -92,8 +92,8 @@ Public Class DataGridComboBox
         Dim Width As Integer
         Dim Height As Integer
         Dim ColumnHeadersVisible As Boolean
-        Sub New(ByVal String1 As Integer)
-            Me.Position = String1
+        Sub New(ByVal position As Integer)
+            Me.Position = position
         End Sub
     End Structure
     ''' <summary>
@@ -175,9 +175,8 @@ Public Class DataGridComboBox
 
         Try
             cbData = sender
-            Dim cbo As ComboBox = cbData
-            iTextString.String1 = cbo.Text
-            iCurrentPos = cbo.SelectionStart
+            iTextString.Text = cbData.Text
+            iCurrentPos = cbData.SelectionStart
 
             ' With the caret at 0 there is no prefix to search for.
             If iCurrentPos <> 0 Then
@@ -186,12 +185,12 @@ Public Class DataGridComboBox
                 ' Selects the first row whose first iCurrentPos characters of DisplayMember equal
                 ' the typed prefix, ignoring case unless CaseSensitiveSearch. For example, "Ber"
                 ' matches "berlin" before "Bern".
-                For SearchStringIndex.Position = 0 To CInt(dtCombo.Rows.Count - 1)
-                    If CBool(IIf(Me.CaseSensitiveSearch, Mid(dtCombo.Rows(SearchStringIndex.Position)(cbo.DisplayMember).ToString, 1, iCurrentPos) = Mid(iTextString.String1, 1, iCurrentPos), UCase(Mid(dtCombo.Rows(SearchStringIndex.Position)(cbo.DisplayMember).ToString, 1, iCurrentPos)) = UCase(Mid(iTextString.String1, 1, iCurrentPos)))) Then
+                For SearchStringIndex.Position = 0 To dtCombo.Rows.Count - 1
+                    If CBool(IIf(Me.CaseSensitiveSearch, Mid(dtCombo.Rows(SearchStringIndex.Position)(cbData.DisplayMember).ToString, 1, iCurrentPos) = Mid(iTextString.Text, 1, iCurrentPos), UCase(Mid(dtCombo.Rows(SearchStringIndex.Position)(cbData.DisplayMember).ToString, 1, iCurrentPos)) = UCase(Mid(iTextString.Text, 1, iCurrentPos)))) Then
                         ' Setting SelectedIndex replaces the text with the whole entry, so the
                         ' caret goes back after the typed prefix.
-                        cbo.SelectedIndex = SearchStringIndex.Position
-                        cbo.SelectionStart = iCurrentPos
+                        cbData.SelectedIndex = SearchStringIndex.Position
+                        cbData.SelectionStart = iCurrentPos
                         bSearchByFirst = True
                         Exit For
                     End If
@@ -200,8 +199,8 @@ Public Class DataGridComboBox
                 ' With no match, the character just typed is removed. For example, "Bex" with the
                 ' caret at 3 becomes "Be" with the caret at 2.
                 If Not bSearchByFirst Then
-                    cbo.Text = Mid(iTextString.String1, 1, iCurrentPos - 1) & Mid(iTextString.String1, iCurrentPos + 1)
-                    cbo.SelectionStart = iCurrentPos - 1
+                    cbData.Text = Mid(iTextString.Text, 1, iCurrentPos - 1) & Mid(iTextString.Text, iCurrentPos + 1)
+                    cbData.SelectionStart = iCurrentPos - 1
                 End If
             End If
         Catch Ex As Exception
@@ -216,21 +215,21 @@ Public Class DataGridComboBox
         Try
             ' Finds the row whose display text equals the box text. With no match, i ends at
             ' Rows.Count and is passed on as StartRow.
-            While i.Position <= CInt(dtCombo.Rows.Count - 1)
+            While i.Position <= dtCombo.Rows.Count - 1
                 'Update 2.5.0 To fix SendKeys
                 If dtCombo.Rows(i.Position)(box.DisplayMember).ToString = box.Text Then Exit While
                 i.Position += 1
             End While
 
             ''Update 2.5.0
-            Dim ColumnWidth As Integer = 250
-            ' ColumnWidth is the dialog height: 250, or half the screen height minus 50 when the
-            ' screen is under 550 high, e.g. 480 gives 190.
-            If SystemInformation.VirtualScreen.Height < 550 Then ColumnWidth = (SystemInformation.VirtualScreen.Height / 2) - 50
+            ' The dialog height: 250, or half the screen height minus 50 when the screen is under
+            ' 550 high, e.g. 480 gives 190.
+            Dim DialogHeight As Integer = 250
+            If SystemInformation.VirtualScreen.Height < 550 Then DialogHeight = (SystemInformation.VirtualScreen.Height / 2) - 50
 
-            Dim LeftPosition As Integer = CType(box, System.Windows.Forms.ComboBox).Location.X
-            Dim WidthPosition As Integer = CType(box, System.Windows.Forms.ComboBox).Location.Y
-            Dim WidthParameter As Integer = CType(box, System.Windows.Forms.ComboBox).Width
+            Dim LeftPosition As Integer = box.Location.X
+            Dim TopPosition As Integer = box.Location.Y
+            Dim BoxWidth As Integer = box.Width
 
             'Update 2.5.0
             DictionaryDataGridForm = New frmDG
@@ -265,8 +264,8 @@ Public Class DataGridComboBox
             DictionaryDataGridForm.DGColumnsHeaderForeColor = DictionaryGridColumnsHeaderForeColor
             DictionaryDataGridForm.DGAlternatingBackColor = DictionaryGridAlternatingBackColor
             DictionaryDataGridForm.DGRowHeaderWidth = DictionaryGridRowHeaderWidth
-            DictionaryDataGridForm.DisplayMember = CType(box, System.Windows.Forms.ComboBox).DisplayMember
-            DictionaryDataGridForm.ValueMember = CType(box, System.Windows.Forms.ComboBox).ValueMember
+            DictionaryDataGridForm.DisplayMember = box.DisplayMember
+            DictionaryDataGridForm.ValueMember = box.ValueMember
 
             'Update 2.6.0
             DictionaryDataGridForm.allDictionaryColumns = Me.allDictionaryColumns
@@ -276,16 +275,16 @@ Public Class DataGridComboBox
 
             ' Converting Location and subtracting Top again gives the box's own screen Y. Adding
             ' Height puts the dialog just below the box.
-            DictionaryDataGridForm.Top = CType(box, System.Windows.Forms.ComboBox).PointToScreen(New Point(LeftPosition, WidthPosition)).Y - CType(box, System.Windows.Forms.ComboBox).Top + CType(box, System.Windows.Forms.ComboBox).Height
+            DictionaryDataGridForm.Top = box.PointToScreen(New Point(LeftPosition, TopPosition)).Y - box.Top + box.Height
             ' If less than the dialog height is left below, the dialog opens above the box
             ' instead.
-            If (SystemInformation.VirtualScreen.Height - DictionaryDataGridForm.Top) <= ColumnWidth Then DictionaryDataGridForm.Top = CType(box, System.Windows.Forms.ComboBox).PointToScreen(New Point(LeftPosition, WidthPosition)).Y - CType(box, System.Windows.Forms.ComboBox).Top - ColumnWidth
-            DictionaryDataGridForm.Left = CType(box, System.Windows.Forms.ComboBox).PointToScreen(New Point(LeftPosition, WidthPosition)).X - CType(box, System.Windows.Forms.ComboBox).Left
+            If (SystemInformation.VirtualScreen.Height - DictionaryDataGridForm.Top) <= DialogHeight Then DictionaryDataGridForm.Top = box.PointToScreen(New Point(LeftPosition, TopPosition)).Y - box.Top - DialogHeight
+            DictionaryDataGridForm.Left = box.PointToScreen(New Point(LeftPosition, TopPosition)).X - box.Left
             ' With allDictionaryColumns nonzero, frmDG keeps its own width.
             If Me.allDictionaryColumns = 0 Then
-                DictionaryDataGridForm.Width = WidthParameter + 15
+                DictionaryDataGridForm.Width = BoxWidth + 15
             End If
-            DictionaryDataGridForm.Height = ColumnWidth
+            DictionaryDataGridForm.Height = DialogHeight
             DictionaryDataGridForm.Tbl = dtCombo
             DictionaryDataGridForm.StartRow = i.Position
             ' Modal, so everything below runs only after the dialog closes.
@@ -302,7 +301,7 @@ Public Class DataGridComboBox
                         ' The box's parent must be a DataGrid bound to a DataSet with DataMember,
                         ' a DataView, or a DataViewManager with DataMember. These are tried in
                         ' that order.
-                        dgCall = CType(box, System.Windows.Forms.ComboBox).Parent
+                        dgCall = box.Parent
                         Try
 
                             ds = dgCall.DataSource
@@ -341,8 +340,8 @@ Public Class DataGridComboBox
                 Catch ex As Exception
                 End Try
             End If
-            Dim oHelper2 As New ComboSettings(Me.Text)
-            With oHelper2
+            Dim pickedEntry As New ComboSettings(Me.Text)
+            With pickedEntry
                 .BackColor = Me.BackColor
                 .ForeColor = Me.ForeColor
                 .DropDownForm = True
@@ -351,15 +350,15 @@ Public Class DataGridComboBox
                 .ColumnHeadersVisible = True
                 ' ReturnRow indexes dtCombo, and its display text is matched back to a list index
                 ' below.
-                .String1 = dtCombo.Rows(DictionaryDataGridForm.ReturnRow)(box.DisplayMember).ToString
+                .Text = dtCombo.Rows(DictionaryDataGridForm.ReturnRow)(box.DisplayMember).ToString
             End With
 
             'Update 2.5.0
 
-            For SearchStringIndex.Position = 0 To CInt(dtCombo.Rows.Count - 1)
+            For SearchStringIndex.Position = 0 To dtCombo.Rows.Count - 1
                 ' With duplicate display texts, the earliest row is selected.
-                If dtCombo.Rows(SearchStringIndex.Position)(Me.DisplayMember).ToString = oHelper2.String1 Then
-                    CType(box, System.Windows.Forms.ComboBox).SelectedIndex = SearchStringIndex.Position
+                If dtCombo.Rows(SearchStringIndex.Position)(Me.DisplayMember).ToString = pickedEntry.Text Then
+                    box.SelectedIndex = SearchStringIndex.Position
                     Exit For
                 End If
             Next
@@ -372,7 +371,7 @@ Public Class DataGridComboBox
 
     End Sub
 
-    Private Sub CustomKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+    Private Sub CustomKeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
         'Update 2.5.0
         Try
 
@@ -396,10 +395,8 @@ Public Class DataGridComboBox
         Select Case m.Msg
             Case 15 'win_msg. Paint
                 Dim g As Graphics
-                Dim Bpen As Pen
                 g = Me.CreateGraphics()
                 brushDefaultBack = New SolidBrush(Me.BackColor)
-                Bpen = New Pen(Color.White, 2)
                 g.FillRectangle(brushDefaultBack, Me.ClientRectangle)
                 ' ButtonColor reads LightBlue until one is set; the button is filled with the
                 ' brush of the last ButtonColor set.
@@ -431,7 +428,6 @@ Public Class DataGridComboBox
                 brushDefaultFore.Dispose()
                 brushDefaultBack.Dispose()
                 gp.Dispose()
-                Bpen.Dispose()
                 g.Dispose()
             Case Else
 
