@@ -37,27 +37,26 @@ Partial Public Class FractionBox
         Return False
     End Function
 
-    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles box.KeyDown
+    Private Sub box_KeyDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles box.KeyDown
 
         Try
             'physically move the cell. 
             If m_runOnceCellControl <> "" Then
                 Dim dataGrid As DataGrid = CType(Me.Parent, DataGrid)
-                Dim rowCount As Integer = dataGrid.CurrentRowIndex
-                Dim columnCount As Integer = dataGrid.CurrentCell.ColumnNumber
-                Dim KeyReleased As String = m_runOnceCellControl
-                Select Case (KeyReleased)
+                Dim row As Integer = dataGrid.CurrentRowIndex
+                Dim column As Integer = dataGrid.CurrentCell.ColumnNumber
+                Select Case m_runOnceCellControl
                     Case "PAGE UP"
                         ' The new row is not range-checked before it is assigned to CurrentCell.
-                        rowCount = rowCount - dataGrid.VisibleRowCount
+                        row = row - dataGrid.VisibleRowCount
                     Case "PAGE DOWN"
-                        rowCount = rowCount + dataGrid.VisibleRowCount
+                        row = row + dataGrid.VisibleRowCount
                     Case "END"
                         ' Moves to the last visible column index, so five visible columns gives
                         ' column 4.
-                        columnCount = dataGrid.VisibleColumnCount - 1
+                        column = dataGrid.VisibleColumnCount - 1
                     Case "HOME"
-                        columnCount = 0
+                        column = 0
                     Case "ENTER"
                         ' Enter and Tab are passed back to the grid as keystrokes, and the cell
                         ' move below is skipped.
@@ -65,15 +64,15 @@ Partial Public Class FractionBox
                         m_runOnceCellControl = ""
                         Exit Try
                     Case "UP"
-                        rowCount = rowCount - 1
+                        row = row - 1
                     Case "TAB"
                         SendKeys.Send("{TAB}")
                         m_runOnceCellControl = ""
                         Exit Try
                     Case "DOWN"
-                        rowCount = rowCount + 1
+                        row = row + 1
                 End Select
-                dataGrid.CurrentCell = New DataGridCell(rowCount, columnCount)
+                dataGrid.CurrentCell = New DataGridCell(row, column)
                 dataGrid.Refresh()
                 ' Clearing the key makes each move run only once. If an earlier line throws, the
                 ' key stays set and the empty catch hides the error.

@@ -8,12 +8,12 @@ Namespace DrareRen.DataGridColumns
         Inherits TextBox
 
         ''' <summary>
-        ''' Only Value drives the logic. In NowState it is the character count in the current
-        ''' segment, and in OldState the zero-based segment index.
+        ''' Only Value drives the logic. In SegmentLength it is the character count in the current
+        ''' segment, and in SegmentIndex the zero-based segment index.
         ''' </summary>
         Private Structure CT
-            Sub New(ByVal String1 As Int32)
-                Value = String1
+            Sub New(ByVal value As Int32)
+                Me.Value = value
             End Sub
 
             Dim Value As Int32
@@ -25,8 +25,8 @@ Namespace DrareRen.DataGridColumns
             Dim ReadOnly1 As Boolean
         End Structure
 
-        Dim NowState As CT
-        Dim OldState As CT
+        Dim SegmentLength As CT
+        Dim SegmentIndex As CT
         Dim MaxLength_ As Integer
         Public forNavigation As Boolean
         Dim StartString, DelimiterChar_ As String
@@ -48,13 +48,13 @@ Namespace DrareRen.DataGridColumns
                 ErrMessageVisible_ = Value
             End Set
         End Property
-        Dim NotNull As Boolean
+        Dim notEmptyOnly_ As Boolean
         Public Property notEmptyOnly() As Boolean
             Get
-                Return NotNull
+                Return notEmptyOnly_
             End Get
             Set(ByVal Value As Boolean)
-                NotNull = Value
+                notEmptyOnly_ = Value
             End Set
         End Property
         Dim ProblemColor_ As Color
@@ -110,11 +110,11 @@ Namespace DrareRen.DataGridColumns
 
                 ' And binds tighter than Or. A partly filled value is reverted, and an empty one
                 ' is reverted only when notEmptyOnly is set.
-                If Me.Text.Length < MaxLength_ And (Me.Text.Length > 0 Or NotNull And Me.Text.Length = 0) Then
+                If Me.Text.Length < MaxLength_ And (Me.Text.Length > 0 Or notEmptyOnly_ And Me.Text.Length = 0) Then
                     Text = StartString
                     Exit Sub
                 End If
-                Dim I, SPI, FracLength, I1 As Integer
+                Dim I, SPI, FracLength As Integer
                 Dim Fraction As String
                 Dim OK As Boolean = False
 
@@ -184,19 +184,19 @@ Namespace DrareRen.DataGridColumns
                 ' Characters already typed in the current segment, counted back from the caret to
                 ' the last delimiter before it. For example, with "abc-d" and the caret at 5, the
                 ' last delimiter is at index 3, so 5 - 3 - 1 = 1.
-                NowState.Value = SelectionStart - Mid(Text, 1, SelectionStart).LastIndexOf(DelimiterChar_) - 1
-                OldState.Value = 0 : OldState.ColorBackColor = BackColor : OldState.ColorForeColor = ForeColor : OldState.Enabled = True
-                OldState.Width = Width : OldState.Height = Height : OldState.ReadOnly1 = True
+                SegmentLength.Value = SelectionStart - Mid(Text, 1, SelectionStart).LastIndexOf(DelimiterChar_) - 1
+                SegmentIndex.Value = 0 : SegmentIndex.ColorBackColor = BackColor : SegmentIndex.ColorForeColor = ForeColor : SegmentIndex.Enabled = True
+                SegmentIndex.Width = Width : SegmentIndex.Height = Height : SegmentIndex.ReadOnly1 = True
 
                 ss = Mid(Text, 1, SelectionStart)
                 I = 1 : I1 = 0
                 While True
-                    ' Counts the delimiters before the caret, so OldState.Value becomes the
+                    ' Counts the delimiters before the caret, so SegmentIndex.Value becomes the
                     ' zero-based index of the segment being edited. OnKeyPress reads this to pick
                     ' the character class.
                     I1 = InStr(Mid(ss, I), DelimiterChar_)
                     If I1 > 0 Then
-                        OldState.Value = OldState.Value + 1
+                        SegmentIndex.Value = SegmentIndex.Value + 1
                         I = I + I1
                     Else
                         Exit While
@@ -282,16 +282,16 @@ Namespace DrareRen.DataGridColumns
         End Sub
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing Then
-                If Not sDesign Is Nothing Then
-                    sDesign.Dispose()
+                If Not components Is Nothing Then
+                    components.Dispose()
                 End If
             End If
             MyBase.Dispose(disposing)
         End Sub
-        Private sDesign As System.ComponentModel.Container
+        Private components As System.ComponentModel.Container
         Private Sub InitializeComponent()
-            Me.sDesign = New System.ComponentModel.Container
-            Me.ttpMessage = New System.Windows.Forms.ToolTip(Me.sDesign)
+            Me.components = New System.ComponentModel.Container
+            Me.ttpMessage = New System.Windows.Forms.ToolTip(Me.components)
             Me.ResumeLayout()
 
         End Sub
@@ -300,17 +300,17 @@ Namespace DrareRen.DataGridColumns
             MyBase.OnKeyPress(e)
             ' With no delimiter set, "-" is used from the first key press onward.
             If DelimiterChar_ = "" Then DelimiterChar_ = "-"
-            Dim Len1, DelimChar1 As Integer, strTyp As String, OK As Boolean
-            Len1 = Me.Text.Length : DelimChar1 = Me.Text.LastIndexOf(DelimiterChar_)
+            Dim Len1, LastDelimiterIndex As Integer, strTyp As String, OK As Boolean
+            Len1 = Me.Text.Length : LastDelimiterIndex = Me.Text.LastIndexOf(DelimiterChar_)
             OK = False : strTyp = "any characters"
             ' Typing over a full selection replaces everything, so the state restarts at the first
             ' segment with no text.
-            If SelectedText = Text Then DelimChar1 = -1 : NowState.Value = 0 : OldState.Value = 0 : Len1 = 0
+            If SelectedText = Text Then LastDelimiterIndex = -1 : SegmentLength.Value = 0 : SegmentIndex.Value = 0 : Len1 = 0
 
             Try
                 ' The class comes from the segment index that KeyUp computed. If FractionsCode
                 ' cannot be read, every key is allowed.
-                Select Case UCase(Mid(FractionsCode(OldState.Value, 0), 1, 1))
+                Select Case UCase(Mid(FractionsCode(SegmentIndex.Value, 0), 1, 1))
                     Case "N"
                         OK = Char.IsDigit(e.KeyChar)
                         strTyp = "numbers"
@@ -333,9 +333,9 @@ Namespace DrareRen.DataGridColumns
                 OK = True
             End Try
 
-            If OK Or e.KeyChar = DelimiterChar_ Or e.KeyChar = Chr(8) Then
+            If OK Or e.KeyChar = DelimiterChar_ Or e.KeyChar = ControlChars.Back Then
 
-                If e.KeyChar <> Chr(8) Then
+                If e.KeyChar <> ControlChars.Back Then
                     ttpMessage.SetToolTip(Me, "")
                     If e.KeyChar <> DelimiterChar_ Then
                         ' Blocks typing once the full mask length is reached, unless the whole
@@ -344,10 +344,10 @@ Namespace DrareRen.DataGridColumns
                         ' Counts the segment length including the key being typed. A delimiter at
                         ' index 0 is handled like having no delimiter and falls back to
                         ' incrementing.
-                        If DelimChar1 > 0 Then
-                            NowState.Value = Len1 - DelimChar1
+                        If LastDelimiterIndex > 0 Then
+                            SegmentLength.Value = Len1 - LastDelimiterIndex
                         Else
-                            NowState.Value = NowState.Value + 1
+                            SegmentLength.Value = SegmentLength.Value + 1
                         End If
                     End If
                     ' Delimiters are inserted and lengths capped only when typing at the end of
@@ -356,71 +356,71 @@ Namespace DrareRen.DataGridColumns
                         If FractionsCode(1, 1) = Nothing Then
                             ' With a single segment there is no delimiter to insert, so keys
                             ' beyond its length are refused.
-                            If NowState.Value > FractionsCode(0, 1) And OldState.Value = 0 Then
+                            If SegmentLength.Value > FractionsCode(0, 1) And SegmentIndex.Value = 0 Then
                                 e.Handled = True
                             End If
                         Else
                             ' The key about to be typed completes the first segment. For lengths 3
                             ' and 2, typing "c" after "ab" appends "c" and then the delimiter,
                             ' giving "abc-".
-                            If NowState.Value = FractionsCode(0, 1) And OldState.Value = 0 Then
+                            If SegmentLength.Value = FractionsCode(0, 1) And SegmentIndex.Value = 0 Then
                                 If e.KeyChar <> DelimiterChar_ Then
                                     AppendText(e.KeyChar.ToString())
                                     AppendText(DelimiterChar_)
                                     ' Handled is set because the character was already appended,
                                     ' so the box does not insert it a second time.
                                     e.Handled = True
-                                    OldState.Value = OldState.Value + 1
+                                    SegmentIndex.Value = SegmentIndex.Value + 1
                                 End If
                             End If
                             If FractionsCode(2, 1) = Nothing Then
-                                If NowState.Value > FractionsCode(1, 1) And OldState.Value = 1 Then
+                                If SegmentLength.Value > FractionsCode(1, 1) And SegmentIndex.Value = 1 Then
                                     e.Handled = True
                                 End If
                             Else
 
                                 ' From the second segment on, auto-insertion needs a delimiter
                                 ' already present in the text, and a key inserts only once.
-                                If DelimChar1 > -1 And NowState.Value = FractionsCode(1, 1) And OldState.Value = 1 And Not e.Handled Then
+                                If LastDelimiterIndex > -1 And SegmentLength.Value = FractionsCode(1, 1) And SegmentIndex.Value = 1 And Not e.Handled Then
                                     If e.KeyChar <> DelimiterChar_ Then
                                         AppendText(e.KeyChar.ToString())
                                         AppendText(DelimiterChar_)
                                         e.Handled = True
-                                        OldState.Value = OldState.Value + 1
+                                        SegmentIndex.Value = SegmentIndex.Value + 1
                                     End If
                                 End If
                                 If FractionsCode(3, 1) = Nothing Then
-                                    If NowState.Value > FractionsCode(2, 1) And OldState.Value = 2 Then
+                                    If SegmentLength.Value > FractionsCode(2, 1) And SegmentIndex.Value = 2 Then
                                         e.Handled = True
                                     End If
                                 Else
 
-                                    If DelimChar1 > -1 And NowState.Value = FractionsCode(2, 1) And OldState.Value = 2 And Not e.Handled Then
+                                    If LastDelimiterIndex > -1 And SegmentLength.Value = FractionsCode(2, 1) And SegmentIndex.Value = 2 And Not e.Handled Then
                                         If e.KeyChar <> DelimiterChar_ Then
                                             AppendText(e.KeyChar.ToString())
                                             AppendText(DelimiterChar_)
                                             e.Handled = True
-                                            OldState.Value = OldState.Value + 1
+                                            SegmentIndex.Value = SegmentIndex.Value + 1
                                         End If
                                     End If
                                     If FractionsCode(4, 1) = Nothing Then
-                                        If NowState.Value > FractionsCode(3, 1) And OldState.Value = 3 Then
+                                        If SegmentLength.Value > FractionsCode(3, 1) And SegmentIndex.Value = 3 Then
                                             e.Handled = True
                                         End If
                                     Else
 
-                                        If DelimChar1 > -1 And NowState.Value = FractionsCode(3, 1) And OldState.Value = 3 And Not e.Handled Then
+                                        If LastDelimiterIndex > -1 And SegmentLength.Value = FractionsCode(3, 1) And SegmentIndex.Value = 3 And Not e.Handled Then
                                             If e.KeyChar <> DelimiterChar_ Then
                                                 AppendText(e.KeyChar.ToString())
                                                 AppendText(DelimiterChar_)
                                                 e.Handled = True
-                                                OldState.Value = OldState.Value + 1
+                                                SegmentIndex.Value = SegmentIndex.Value + 1
                                             End If
                                         End If
 
                                         ' The fifth segment is the last possible one, so keys
                                         ' beyond its length are refused.
-                                        If NowState.Value > FractionsCode(4, 1) And OldState.Value = 4 Then
+                                        If SegmentLength.Value > FractionsCode(4, 1) And SegmentIndex.Value = 4 Then
                                             e.Handled = True
                                         End If
 
@@ -435,18 +435,18 @@ Namespace DrareRen.DataGridColumns
                     e.Handled = False
                     ' The character being removed is the delimiter itself, so editing moves back
                     ' to the previous segment.
-                    If Len1 - DelimChar1 = 1 Then
-                        OldState.Value = OldState.Value - 1
-                        If DelimChar1 > -1 Then
-                            NowState.Value = Len1 - DelimChar1
+                    If Len1 - LastDelimiterIndex = 1 Then
+                        SegmentIndex.Value = SegmentIndex.Value - 1
+                        If LastDelimiterIndex > -1 Then
+                            SegmentLength.Value = Len1 - LastDelimiterIndex
                         Else
-                            NowState.Value = NowState.Value - 1
+                            SegmentLength.Value = SegmentLength.Value - 1
                         End If
                     Else
-                        If DelimChar1 > -1 Then
-                            NowState.Value = Len1 - DelimChar1 - 1
+                        If LastDelimiterIndex > -1 Then
+                            SegmentLength.Value = Len1 - LastDelimiterIndex - 1
                         Else
-                            NowState.Value = Len1 - 1
+                            SegmentLength.Value = Len1 - 1
                         End If
                     End If
                 End If
