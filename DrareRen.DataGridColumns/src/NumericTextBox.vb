@@ -118,15 +118,15 @@ Public Class NumericTextBox
                 Me.Text = TextSave
             Else
                 If Me.DecimalLength <> 0 Then
-                    Dim t1 As Integer
+                    Dim delimiterAt As Integer
                     ' Before the first key press sets it, the delimiter is the "." that it
                     ' defaults to.
-                    t1 = InStr(Me.Text, IIf(DelimiterChars = "", ".", DelimiterChars))
-                    If t1 > 0 Then
-                        If Me.Text.Length - t1 > Me.DecimalLength Then
+                    delimiterAt = InStr(Me.Text, IIf(DelimiterChars = "", ".", DelimiterChars))
+                    If delimiterAt > 0 Then
+                        If Me.Text.Length - delimiterAt > Me.DecimalLength Then
                             ' InStr is 1-based, so this keeps the delimiter plus DecimalLength
-                            ' digits: "12.3456" with 2 gives t1 = 3 and "12.34".
-                            Me.Text = Me.Text.Substring(0, t1 + Me.DecimalLength)
+                            ' digits: "12.3456" with 2 gives delimiterAt = 3 and "12.34".
+                            Me.Text = Me.Text.Substring(0, delimiterAt + Me.DecimalLength)
                             ' Leaving here skips the notEmptyOnly check for truncated text.
                             Exit Sub
                         End If
@@ -166,19 +166,19 @@ Public Class NumericTextBox
         forNavigation = False
     End Sub
     Private Structure CharData
-        Public String1 As Integer
+        Public Value As Integer
         Public Color1 As System.Drawing.Color
         Public Color2 As System.Drawing.Color
         Public Flag1 As Boolean
         Public Index1 As Integer
         Public Index2 As Integer
         Public Flag2 As Boolean
-        Public Sub New(ByVal String1 As Integer)
-            Me.String1 = String1
+        Public Sub New(ByVal value As Integer)
+            Me.Value = value
         End Sub
     End Structure
-    Dim CharData2 As CharData
-    Dim CharData3 As CharData
+    Dim FractionLength As CharData
+    Dim DelimiterPosition As CharData
     Public forNavigation As Boolean
 
     Dim TextSave As String
@@ -205,17 +205,17 @@ Public Class NumericTextBox
             If e.KeyChar = ChrW(Keys.Back) Then e.Handled = False : Exit Sub
             ' A blank delimiter becomes "." on the first key press, not before.
             If DelimiterChars = "" Then DelimiterChars = "." ' Инициализация  разделителя целой и дробной части 
-            CharData2.String1 = 0                        'Обнуление  длины дробной части
-            CharData3.String1 = -1                       'Обновление  переменной, содержащей индекс разделителя целой и дробной части 
+            FractionLength.Value = 0                        'Обнуление  длины дробной части
+            DelimiterPosition.Value = -1                       'Обновление  переменной, содержащей индекс разделителя целой и дробной части 
             Try
                 ' Counts the digits after the last delimiter left of the caret. For "12.34" with
                 ' the caret at 5, 5 - 2 - 1 = 2. The 1-based InStr is the caret position right
                 ' after the delimiter.
-                CharData2.String1 = Me.TextLength - Mid(Me.Text, 1, Me.SelectionStart).LastIndexOf(DelimiterChars) - 1
-                CharData3.String1 = InStr(Me.Text, DelimiterChars)
+                FractionLength.Value = Me.TextLength - Mid(Me.Text, 1, Me.SelectionStart).LastIndexOf(DelimiterChars) - 1
+                DelimiterPosition.Value = InStr(Me.Text, DelimiterChars)
             Catch Exp As Exception
-                CharData2.String1 = -1
-                CharData3.String1 = 0
+                FractionLength.Value = -1
+                DelimiterPosition.Value = 0
             End Try
 
             If Me.IntegerOnlys = True And e.KeyChar = DelimiterChars Then ' если выбрана опция "только целое" 
@@ -233,10 +233,10 @@ Public Class NumericTextBox
             ' it.
             If Me.MinValues <> 0 Or Me.MaxValues <> 0 Then TextSaveKey = Me.Text
             If e.KeyChar <> DelimiterChars Then
-                If Me.DecimalLength <> 0 And CharData3.String1 > 0 Then
+                If Me.DecimalLength <> 0 And DelimiterPosition.Value > 0 Then
                     ' Refuses input right of the delimiter once the fraction is full. Input left
                     ' of it still goes through.
-                    If (CharData2.String1) >= Me.DecimalLength And Me.SelectionStart >= CharData3.String1 Then
+                    If (FractionLength.Value) >= Me.DecimalLength And Me.SelectionStart >= DelimiterPosition.Value Then
                         e.Handled = True                 ' Текущий символ не бутем брать 
                         ComputeError(IIf(ErrMessageDigits = "", "Вы достигли предела допустимой длины числа после запятой = " & CStr(Me.DecimalLength) & ".", ErrMessageDigits))
                         Exit Sub
