@@ -47,17 +47,17 @@ Partial Friend Class WinFormsApplication
         'Check command line args for nosplash key.
         'If true nosplash will not be shown.
         Dim ComLineArgs As String = String.Empty
-        Dim ComLineArgKK As Integer
+        Dim ComLineArgIndex As Integer
         ' Ends only when indexing past the last argument throws; with no arguments the first read
         ' throws and the string stays empty.
         Do While True
             Try
                 ' The no-splash switch is dropped only as the first argument; elsewhere it is
                 ' kept.
-                If Not (ComLineArgKK = 0 And e.CommandLine(ComLineArgKK) = My.Resources.NoSplash) Then
-                    ComLineArgs = ComLineArgs + e.CommandLine(ComLineArgKK) & " "
+                If Not (ComLineArgIndex = 0 And e.CommandLine(ComLineArgIndex) = My.Resources.NoSplash) Then
+                    ComLineArgs = ComLineArgs + e.CommandLine(ComLineArgIndex) & " "
                 End If
-                ComLineArgKK = ComLineArgKK + 1
+                ComLineArgIndex = ComLineArgIndex + 1
             Catch ex As Exception
                 Exit Do
             End Try

@@ -11,8 +11,7 @@ Namespace DrareRen.DataGridColumns
 		''' Always returns False and skips base, so the parent never previews keys.
 		''' </summary>
 		Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
-			Dim eat As Boolean = False
-			Return eat
+			Return False
 		End Function
 
 	End Class

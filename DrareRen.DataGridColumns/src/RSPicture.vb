@@ -12,9 +12,8 @@ Namespace DrareRen.DataGridColumns
         Protected Overrides Function ProcessKeyMessage(ByRef m As Message) As Boolean
             ' Overwritten by every key message, so only the latest is kept.
             PreProcessKey = m.WParam.ToInt32()
-            Dim e As Boolean
-            ' Unset Boolean is False, so normal key handling continues.
-            Return e
+            ' False lets normal key handling continue.
+            Return False
         End Function
 
     End Class

@@ -124,7 +124,7 @@ Public Class frmFind
         savedReplaceString = s
     End Sub
 
-    Private Sub DataGridF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFind_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             FindString("")
             FindReplaceString("")

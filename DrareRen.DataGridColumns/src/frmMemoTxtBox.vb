@@ -252,9 +252,7 @@ Public Class frmMemoTxtBox
     End Sub
 
     Public Function FontClick() As Font
-        Dim dlgFont As FontDialog
         Try
-            dlgFont = Me.dlgFont
             ' Before Load stores the name, size and style, the dialog starts from the memo's font.
             ' If a stored one is invalid, this throws. FontClick then returns Nothing.
             dlgFont.Font = If(MemoFontName Is Nothing, rchtbMemo.Font, New Font(MemoFontName, CInt(MemoFontSize), FontValue(MemoFontStyle)))

@@ -56,8 +56,7 @@ Public Class images
         Try
             StringImage = Image.FromStream(New MemoryStream(ImgByte))
         Catch ex As Exception
-            Dim ret As System.Drawing.Image = Nothing
-            StringImage = ret
+            StringImage = Nothing
         End Try
     End Function
 End Class
